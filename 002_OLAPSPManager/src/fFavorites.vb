@@ -97,4 +97,39 @@ L0:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "fMain.cmdLoad_Click")
     End Sub
 
+    ''' <summary>
+    ''' Drops the selected favourite from the list and rewrites the registry value "Favorites" without
+    ''' its "url;list;guid" line.
+    ''' </summary>
+    Private Sub cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemove.Click
+        On Error GoTo L0
+        Dim strKeyPath As String = "Software\PeldeNor\OSS"
+        Dim strFavorites As String = ""
+        Dim varFavoritesItem As Object
+        Dim varFavoritesDetails As Object
+
+        If lvLists.SelectedItems.Count = 0 Then Exit Sub
+        Dim lviItem As ListViewItem = lvLists.SelectedItems(0)
+
+        For Each varFavoritesItem In Split(ReadFromRegistry(Microsoft.Win32.RegistryHive.CurrentUser, strKeyPath, "Favorites", ""), vbCrLf)
+            If varFavoritesItem <> "" Then
+                varFavoritesDetails = Split(varFavoritesItem, ";")
+                If Not (LCase(varFavoritesDetails(0)) = lviItem.SubItems(1).Text And LCase(varFavoritesDetails(1)) = lviItem.Text) Then
+                    If strFavorites = "" Then
+                        strFavorites = varFavoritesItem
+                    Else
+                        strFavorites = strFavorites & vbCrLf & varFavoritesItem
+                    End If
+                End If
+            End If
+        Next
+        WriteToRegistry(Microsoft.Win32.RegistryHive.CurrentUser, strKeyPath, "Favorites", strFavorites)
+
+        lvLists.Items.Remove(lviItem)
+        If lvLists.Items.Count = 0 Then cmdLoad.Enabled = False
+        Exit Sub
+L0:
+        subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "fFavorites.cmdRemove_Click")
+    End Sub
+
 End Class

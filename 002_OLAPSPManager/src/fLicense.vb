@@ -74,7 +74,7 @@ Public Class fLicense
 140:            strRegisteredEmail = Trim(txtRegisteredEmail.Text)
 
                 Dim blnDX As Boolean
-340:            If Right(Trim(strRes), 2) = "DX" Then
+340:            If Microsoft.VisualBasic.Right(Trim(strRes), 2) = "DX" Then
 370:                blnDX = True
 380:            End If
 150:            SaveLicenseToSettingsFile(blnDX)
@@ -111,9 +111,9 @@ cmdActivate_Click_Error:
         objHTTP = CreateObject("Microsoft.XMLHTTP")
 
 40:     Dim strRequest As String
-50:     If Right(strLicenseKey, 2) = "EL" Then
+50:     If Microsoft.VisualBasic.Right(strLicenseKey, 2) = "EL" Then
 60:         strRequest = "http://www.vendor.example/dbscripts/RegisterProduct.asp?App=OSSEL" & "&Email=" & strRegisteredEmail & "&Key=" & strLicenseKey
-70:     ElseIf Right(Trim(strLicenseKey), 2) = "DX" Then
+70:     ElseIf Microsoft.VisualBasic.Right(Trim(strLicenseKey), 2) = "DX" Then
 75:         strRequest = "http://www.vendor.example/dbscripts/RegisterProduct.asp?App=OSSEL" & "&Email=" & strRegisteredEmail & "&Key=" & strLicenseKey
 80:     Else
 90:         strRequest = "http://www.vendor.example/dbscripts/RegisterProduct.asp?App=OSSSU" & "&Email=" & strRegisteredEmail & "&Key=" & strLicenseKey
