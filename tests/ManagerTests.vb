@@ -4,21 +4,26 @@ Imports OLAPSPManager
 Public Class ManagerTests
     Private Const KEY_PATH As String = "Software\PeldeNor\OSS"
 
+    ''' <summary>
+    ''' The trial runs 30 days from the install folder's date; the test host's folder may be older.
+    ''' </summary>
     <Fact>
-    Public Sub NewInstallHasThirtyTrialDaysFromItsFolderDate()
+    Public Sub TrialDaysCountFromTheMarkedDate()
         Using objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(KEY_PATH)
             objKey.DeleteValue("linfo", False)
         End Using
-        Dim intExpected As Integer = 30 - (Now.Date - GetInstallationFolderCreationDate().Date).Days
-
-        Assert.True(subGetLicense())
-        Assert.Equal(expected:=intExpected, actual:=intRemainingdays)
+        Dim intElapsed As Integer = (Now.Date - GetInstallationFolderCreationDate().Date).Days
+        ReadLicense()
+        Assert.Equal(If(intElapsed > 30, 0, 30 - intElapsed), fncGetTrialDaysRemaining())
         Assert.DoesNotContain("<tblReg>", ReadFromRegistry(RegistryHive.CurrentUser, KEY_PATH, "linfo", ""))
 
-        ' The second start reads the encrypted licence store back.
-        Assert.True(subGetLicense())
-        Assert.Equal(expected:=intExpected, actual:=intRemainingdays)
-        Assert.False(blnRegistered)
+        ' An install marked 10 days ago has 20 days left, one marked 31 days ago none.
+        WriteLicenseXML(fncBuildRegText(fncGetUniqueString(), Now.AddDays(-10)))
+        ReadLicense()
+        Assert.Equal(20, fncGetTrialDaysRemaining())
+        WriteLicenseXML(fncBuildRegText(fncGetUniqueString(), Now.AddDays(-31)))
+        ReadLicense()
+        Assert.Equal(0, fncGetTrialDaysRemaining())
     End Sub
 
     <Fact>

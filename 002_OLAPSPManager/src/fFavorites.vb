@@ -80,6 +80,7 @@ L0:
         strURL = ""
         strListName = ""
         strListGUID = ""
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 
@@ -87,6 +88,7 @@ L0:
         On Error GoTo L0
         ' With no selection the dialog stays open and the fields are unchanged.
         If lvLists.SelectedItems.Count > 0 Then
+            Me.DialogResult = DialogResult.OK
             Me.Hide()
             strURL = lvLists.SelectedItems(0).SubItems(1).Text
             strListName = lvLists.SelectedItems(0).Text

@@ -322,6 +322,7 @@ L0:
 340:    strSelectedOperators = GetSelectedOperators()
 350:    CalculatedFormula = "CALCULATED(" & GetView() & ") AS [" & CalculatedFieldName & "]|" & _
                             GetSelectedFields() & "|" & intOprFlag & "|" & strSelectedOperators
+        Me.DialogResult = DialogResult.OK
 360:    Me.Hide()
 370:    Exit Sub
 L0:
@@ -333,6 +334,7 @@ L0:
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         CalculatedFormula = ""
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 

@@ -102,6 +102,7 @@ L0:
 260:    DimensionName = txtDimensionName.Text
 270:    Formula = "COMPOSITE(" & strCaptions & ")"
 280:    DimensionFields = Formula & "|" & strNames
+        Me.DialogResult = DialogResult.OK
 290:    Me.Hide()
 300:    Exit Sub
 L0:
@@ -115,6 +116,7 @@ L0:
         DimensionName = ""
         DimensionFields = ""
         Formula = ""
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 End Class
