@@ -1,0 +1,108 @@
+Imports System.Reflection
+Imports OLAPStatisticsForSharePoint
+
+Public Class StatisticsToolTests
+
+    Private Const FIELDS As String = "Country;Country;Choice;None;:City;City;Choice;None;:Amount;Amount;Currency;Sum;:" &
+                                     "Created;Created;DateTime;None;:Place;Place;Composite Field;None;COMPOSITE(Country,City|Country,City)"
+
+    ''' <summary>
+    ''' Writes a small list the way the manager's Run Statistics does (database file and field
+    ''' selection in the registry), then loads it into a new window as the tool's start does.
+    ''' </summary>
+    Private Function LoadedWindow() As frmMain
+        Dim objFields As New OLAPSPManager.cSharePointFields
+        objFields.FromString(FIELDS)
+        Dim xmlRows As New Xml.XmlDocument
+        xmlRows.LoadXml("<data><row ows_Country=""France"" ows_City=""Paris"" ows_Amount=""10"" ows_Created=""2023-01-15 10:00:00""/>" &
+                        "<row ows_Country=""France"" ows_City=""Lyon"" ows_Amount=""20"" ows_Created=""2023-02-20 11:00:00""/>" &
+                        "<row ows_Country=""Germany"" ows_City=""Berlin"" ows_Amount=""5"" ows_Created=""2024-05-03 09:00:00""/>" &
+                        "<row ows_Country=""France"" ows_City=""Paris"" ows_Amount=""7"" ows_Created=""2024-07-09 14:00:00""/></data>")
+        Dim dicItems As New Dictionary(Of String, OLAPSPManager.cData)
+        For Each xmlRow As Xml.XmlNode In xmlRows.DocumentElement.ChildNodes
+            Dim objItem As New OLAPSPManager.cData
+            objItem.FromXMLAttributes(xmlRow.Attributes, objFields)
+            dicItems.Add(CStr(dicItems.Count + 1), objItem)
+        Next
+        OLAPSPManager.mMain.strFullAccessFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.mdb")
+        OLAPSPManager.mDBCode.subFillDataToDB(dicItems, objFields, New ProgressBar, New Label, False)
+        OLAPSPManager.mMain.WriteFieldsToRegistry("statisticstooltests", objFields.ToStringRecord)
+
+        Dim frm As New frmMain
+        frm.subLoadDB(OLAPSPManager.mMain.strFullAccessFilePath, "statisticstooltests")
+        Return frm
+    End Function
+
+    ''' <summary>The text of the grid's cell in the row headed strRow and the column headed strColumn.</summary>
+    Private Shared Function Figure(ByVal ctlGrid As Control, ByVal strRow As String, ByVal strColumn As String) As String
+        Dim tblFigures As DataGridView = TryCast(ctlGrid, DataGridView)
+        If tblFigures Is Nothing Then
+            Return ctlGrid.Controls.Cast(Of Control).Select(Function(c) Figure(c, strRow, strColumn)).FirstOrDefault(Function(s) s IsNot Nothing)
+        End If
+        Dim objColumn As DataGridViewColumn = tblFigures.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.HeaderText = strColumn)
+        Return CStr(tblFigures.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = strRow).Cells(objColumn.Index).Value)
+    End Function
+
+    <Fact>
+    Public Sub SelectNamesTheColumnTheManagerMadeForADottedField()
+        Assert.Equal("SELECT [ItemID], [ExtRef] FROM tblTable", New cSelectedFields().FromString("Ext.Ref;Reference;Text;None;"))
+    End Sub
+
+    <Fact>
+    Public Sub TabsAreCaptionedAsTheViewCodeReadsThem()
+        Using frm As New frmMain
+            frm.tcOLAP.SelectedIndex = 0
+            Assert.Equal("Grid", frm.tcOLAP.SelectedTab.Text)
+            frm.tcOLAP.SelectedIndex = 1
+            Assert.Equal("Chart", frm.tcOLAP.SelectedTab.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadDBBuildsTheCubeFromTheManagersDatabase()
+        Using frm As frmMain = LoadedWindow()
+            Assert.True(frm.TolapCube1.Active)
+            Assert.Equal({"Items (Count)", "Amount (Sum)"}, frm.TolapGrid1.Measures.Select(Function(m) m.DisplayName))
+            For Each strHierarchy As String In {"Place", "Country", "City", "Amount", "Day of the Week - Created", "Created"}
+                Assert.NotNull(frm.TolapChart1.Dimensions.FindHierarchyByDisplayName(strHierarchy))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GridShowsTheMeasureForTwoHierarchies()
+        Using frm As frmMain = LoadedWindow()
+            frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
+            Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
+            Assert.Equal("", Figure(frm.TolapGrid1, "Germany", "Lyon | Amount (Sum)"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedReportViewOpensBack()
+        Dim strView As String = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.olapreport")
+        Using frm As frmMain = LoadedWindow()
+            frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
+            GetType(frmMain).GetMethod("SaveOLAPViewFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strView})
+            frm.ShowReportGrid2Dimensions1Measure("", "", "")
+            frm.OpenCustomReport(strView)
+            Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
+            Assert.Equal(strView, frm.sbBar2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OfflineCubeOpensWithoutTheDatabase()
+        Dim strCube As String = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.offlinecube")
+        Using frm As frmMain = LoadedWindow()
+            frm.TolapCube1.SaveCompressed(strCube)
+        End Using
+        IO.File.Delete(OLAPSPManager.mMain.strFullAccessFilePath)
+        Using frm As New frmMain
+            Assert.True(CBool(GetType(frmMain).GetMethod("ShowOpenOfflineCubeFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strCube})))
+            frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
+            Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
+        End Using
+    End Sub
+
+End Class
