@@ -128,7 +128,9 @@ Module mDBCode
             If intPosition > 0 Then
                 ' Both arguments have spaces turned into "*_*" and are joined by "|"; for example
                 ' a registry path "C:\My Data" is passed as "c:*my*_*data".
-                Process.Start(fncClearEndSlash(Application.StartupPath) & "\OLAPStatisticsSP.exe", EncodeParameterFriendly(EncodeFolderPath(strFullRegistryPath)) & "|" & EncodeParameterFriendly(strFullAccessFilePath))
+                ' The database path is given with this system's separator: Mono's argument parsing
+                ' drops backslashes.
+                Process.Start(IO.Path.Combine(Application.StartupPath, "OLAPStatisticsSP.exe"), EncodeParameterFriendly(EncodeFolderPath(strFullRegistryPath)) & "|" & EncodeParameterFriendly(Replace(strFullAccessFilePath, "\", IO.Path.DirectorySeparatorChar)))
             Else
                 MsgBox("This particular SharePoint list has no items!", MsgBoxStyle.Critical, "OLAP Statistics and Reporting for SharePoint")
             End If
