@@ -57,4 +57,73 @@ Public Class ManagerTests
         Assert.Equal("http://127.0.0.1/sites/demo;Sales;{1}", ReadFromRegistry(RegistryHive.CurrentUser, KEY_PATH, "Favorites", ""))
         frm.Close()
     End Sub
+    ''' <summary>
+    ''' New Hierarchy: level captions for the tool's subLoadDB, internal names after "|" for FromArray.
+    ''' </summary>
+    <Fact>
+    Public Sub NewHierarchyGivesTheCompositeFormulaTheOthersRead()
+        Dim objListFields As cSharePointFields = ListInGrid("Region_x;Region;Lookup;None;:Prod;Product;Choice;None;:Qty;Quantity;Number;Sum;")
+
+        Dim frm As New fNewDimension
+        frm.LoadTextFields(objListFields)
+        frm.Show()
+        Assert.False(frm.cboField1.Items.Contains("Quantity"))
+        Assert.False(frm.cboField2.Enabled)
+        frm.txtDimensionName.Text = "Geo"
+        frm.cboField1.SelectedItem = "Region"
+        frm.cmdConfirm.PerformClick()
+        Assert.Equal("You need to specify atleast two fields to continue", frm.lblWarning.Text)
+        frm.cboField2.SelectedItem = "Product"
+        frm.txtDimensionName.Text = "region"
+        frm.cmdConfirm.PerformClick()
+        Assert.Equal("'region' already exists in the list! Specify another name.", frm.lblWarning.Text)
+        frm.txtDimensionName.Text = "Geo"
+        frm.cmdConfirm.PerformClick()
+        Assert.Equal("COMPOSITE(Region,Product)", frm.Formula)
+        Assert.Equal("COMPOSITE(Region,Product)|Region_x,Prod", frm.DimensionFields)
+        frm.Close()
+
+        Dim objRows(,) As Object = {{"Geo", "Composite Field", "Geo", "True", "None", frm.DimensionFields}}
+        Dim objSelected As New cSharePointFields
+        objSelected.FromArray(objRows, objListFields)
+        Assert.Equal({"Geo", "Region_x", "Prod"}, objSelected.dicList.Keys)
+    End Sub
+
+    ''' <summary>
+    ''' New Calculated Field: with 2nd precedence the division's zero guard keeps the bracket closed.
+    ''' </summary>
+    <Fact>
+    Public Sub NewCalculatedFieldGivesAFormulaWithBalancedBrackets()
+        Dim objListFields As cSharePointFields = ListInGrid("Amt;Amount;Number;Sum;:Qty;Quantity;Number;Sum;:Cost;Cost;Currency;Sum;")
+        Dim frm As New fNewCalculatedMember
+        frm.LoadNumericFields(objListFields)
+        frm.Show()
+        frm.cmdAdd.PerformClick()
+        Assert.Equal("Please specify a caption for this calculated field", frm.lblWarning.Text)
+
+        frm.txtCaption.Text = "Ratio"
+        frm.cboFirst.SelectedItem = "Amount"
+        frm.cboOperator1.SelectedItem = "ADD"
+        frm.cboSecond.SelectedItem = "Quantity"
+        frm.cboOperator2.SelectedItem = "DIVIDE"
+        frm.cboThird.SelectedItem = "Cost"
+        frm.optPrecedence2.Checked = True
+        frm.cmdAdd.PerformClick()
+        Assert.Equal("CALCULATED(IIf(Cost>0,Amt + (Qty / Cost), 0)) AS [Ratio]|Amt,Qty,Cost|1|ADD,DIVIDE", frm.CalculatedFormula)
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The list's fields as LoadFields leaves them in the main window's grid, where the dialogs look
+    ''' up internal names and existing captions.
+    ''' </summary>
+    Private Function ListInGrid(ByVal strFields As String) As cSharePointFields
+        Dim objListFields As New cSharePointFields
+        objListFields.FromString(strFields)
+        Dim frmFields As fMain = OLAPSPManager.My.MyProject.Forms.fMain
+        frmFields.fps.MaxCols = 6
+        frmFields.fps.MaxRows = 0
+        frmFields.fps.SetArray(1, 1, objListFields.ToArray)
+        Return objListFields
+    End Function
 End Class

@@ -4,7 +4,7 @@ Imports OLAPStatisticsForSharePoint
 Public Class StatisticsToolTests
 
     Private Const FIELDS As String = "Country;Country;Choice;None;:City;City;Choice;None;:Amount;Amount;Currency;Sum;:" &
-                                     "Created;Created;DateTime;None;:Place;Place;Composite Field;None;COMPOSITE(Country,City|Country,City)"
+                                     "Created;Created;DateTime;None;:Place;Place;Composite Field;None;COMPOSITE(Country,City)|Country,City"
 
     ''' <summary>
     ''' Writes a small list the way the manager's Run Statistics does (database file and field

@@ -45,7 +45,7 @@ Public Class fNewCalculatedMember
 240:            Else
 250:                If strSecondOperator = "/" Then
 260:                    strSecondString = "IIf(" & strThirdOperandCaption & ">0," & strSecondString & " " & strSecondOperator & _
-                                            " " & strThirdOperandCaption & ", 0)"
+                                            " " & strThirdOperandCaption & "), 0)"
 270:                Else
 280:                    strSecondString = strSecondString & " " & strSecondOperator & " " & strThirdOperandCaption & ")"
 290:                End If
