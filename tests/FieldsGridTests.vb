@@ -1,4 +1,3 @@
-Imports System.Net
 Imports System.Reflection
 Imports OLAPSPManager
 
@@ -7,24 +6,7 @@ Imports OLAPSPManager
 ''' does: Retrieve, tick and choose in the grid, Run Statistics.
 ''' </summary>
 Public Class FieldsGridTests
-    Implements IDisposable
-
-    Private objServer As SharePointServer.SoapServer
-    Private strBase As String
-
-    Public Sub New()
-        Dim objPort As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        objPort.Start()
-        Dim intPort As Integer = CType(objPort.LocalEndpoint, IPEndPoint).Port
-        objPort.Stop()
-        objServer = New SharePointServer.SoapServer(intPort, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleSite.xml"))
-        objServer.Start()
-        strBase = "http://127.0.0.1:" & intPort
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        objServer.Stop()
-    End Sub
+    Inherits SharePointSite
 
     ' Select All, Manager unticked by a click, Sum chosen for ID with the drop-down still open:
     ' Run Statistics stores exactly that, and LoadFields puts it back into the grid.

@@ -1,4 +1,3 @@
-Imports System.Net
 Imports OLAPSPManager
 
 ''' <summary>
@@ -6,24 +5,7 @@ Imports OLAPSPManager
 ''' SampleSite.xml on a free loopback port, called the way fMain calls it.
 ''' </summary>
 Public Class SharePointTests
-    Implements IDisposable
-
-    Private objServer As SharePointServer.SoapServer
-    Private strBase As String
-
-    Public Sub New()
-        Dim objPort As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        objPort.Start()
-        Dim intPort As Integer = CType(objPort.LocalEndpoint, IPEndPoint).Port
-        objPort.Stop()
-        objServer = New SharePointServer.SoapServer(intPort, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleSite.xml"))
-        objServer.Start()
-        strBase = "http://127.0.0.1:" & intPort
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        objServer.Stop()
-    End Sub
+    Inherits SharePointSite
 
     ' Retrieve, tree click on a list of the sub-site, Run Statistics.
     <Fact>
