@@ -9,7 +9,7 @@ Public Class FieldsGridTests
     Inherits SharePointSite
 
     ' Select All, Manager unticked by a click, Sum chosen for ID with the drop-down still open:
-    ' Run Statistics stores exactly that, and LoadFields puts it back into the grid.
+    ' Run Statistics stores exactly that, and a new Retrieve of the list puts it back into the grid.
     <Fact>
     Public Sub TickedFieldsAndChosenMeasureAreStoredAndRestored()
         ' Not shown: fMain's Load runs the trial check, which has run out for the test host's folder.
@@ -36,7 +36,7 @@ Public Class FieldsGridTests
 
         Dim strListURL As String = strBase & "/sites/demo/Regions"
         Assert.Equal("ID;ID;Counter;Sum;:Title;Region;Text;;", ReadFieldsFromRegistry(strListURL))
-        frm.LoadFields(strListURL)
+        Click(frm.cmdLoadURL, EventArgs.Empty, "OnClick")
         Assert.Equal({"1", "0", "1", "Sum"}, {Cell(fps, 4, 1), Cell(fps, 4, 2), Cell(fps, 4, 3), Cell(fps, 5, 1)})
         frm.Dispose()
     End Sub

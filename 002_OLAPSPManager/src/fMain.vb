@@ -122,7 +122,9 @@ L0:
                     sb.Items("List").Text = strListName
 260:
                     ' A list that fails to load falls back to the whole site tree at L1; success
-                    ' jumps to L2.
+                    ' jumps to L2. The site is set first: LoadFields reads the saved selection
+                    ' under the site and list.
+                    strSiteURL = objSharePoint.ServerPath
                     If LoadSPList(False) Then
                         strSiteURL = objSharePoint.ServerPath
 300:
