@@ -126,4 +126,17 @@ Public Class ManagerTests
         frmFields.fps.SetArray(1, 1, objListFields.ToArray)
         Return objListFields
     End Function
+
+    <Fact>
+    Public Sub ErrorReportOpensTheReportAsMail()
+        Dim frm As New frmErrorReport
+        frm.txtReport.Text = "At Line: 510"
+        frm.Show()
+        frm.cmdOpenEmail.PerformClick()
+        Dim frmMail As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Controls.ContainsKey("txtMail"))
+        Assert.Contains("To: errors@peldenor.net", frmMail.Controls("txtMail").Text)
+        Assert.EndsWith("At Line: 510", frmMail.Controls("txtMail").Text)
+        frmMail.Close()
+        frm.Close()
+    End Sub
 End Class
