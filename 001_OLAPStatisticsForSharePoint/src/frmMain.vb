@@ -1587,8 +1587,8 @@ L0:
         Err.Clear()
     End Function
     ''' <summary>
-    ''' The size goes through CInt, so 8.25 comes back as 8, and halves round to even (8.5 becomes
-    ''' 8, 9.5 becomes 10). An empty or short string fails the whole Font line and returns Nothing.
+    ''' The size is read back as the number FontToString wrote, so 8.25 stays 8.25. An empty or
+    ''' short string fails the whole Font line and returns Nothing.
     ''' </summary>
     Private Function GetFontFromString(ByVal strFontString As String) As Font
         On Error Resume Next
@@ -1597,7 +1597,7 @@ L0:
 
         utemp = Split(strFontString, ",")
 
-        oFont = New Font(CStr(utemp(0)), CInt(utemp(1)), CInt(utemp(2)), CInt(utemp(3)))
+        oFont = New Font(CStr(utemp(0)), CSng(utemp(1)), CInt(utemp(2)), CInt(utemp(3)))
         GetFontFromString = oFont
 
         Err.Clear()

@@ -30,14 +30,16 @@ Public Class cSharePointConnection
     ''' and returns whether that site answers.
     ''' </summary>
     Public Function ConnectWebs(ByVal blnWSDL As Boolean) As Boolean
+        On Error GoTo ERR_Renamed
         objWebs = New WebsService.Webs
         Connect(objWebs, SiteURL(blnWSDL), "Webs.asmx")
-        Try
-            objWebs.GetWeb(SiteURL(blnWSDL))
-            Return True
-        Catch ex As Exception
-            Return False
-        End Try
+        objWebs.GetWeb(SiteURL(blnWSDL))
+        ConnectWebs = True
+        Exit Function
+
+' A URL that is not one, a site or a server that does not answer: False.
+ERR_Renamed:
+        ConnectWebs = False
     End Function
 
     ''' <summary>
@@ -53,13 +55,14 @@ Public Class cSharePointConnection
     ''' children. Nothing when a site does not answer.
     ''' </summary>
     Public Function GetAllSites() As Dictionary(Of String, cField)
+        On Error GoTo ERR_Renamed
         Dim dicSites As New Dictionary(Of String, cField)
-        Try
-            AddSite(dicSites, objWebs.GetWeb(ServerPath))
-            Return dicSites
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        AddSite(dicSites, objWebs.GetWeb(ServerPath))
+        GetAllSites = dicSites
+        Exit Function
+
+ERR_Renamed:
+        GetAllSites = Nothing
     End Function
 
     Private Sub AddSite(ByVal dicSites As Dictionary(Of String, cField), ByVal objWeb As Xml.XmlNode)
@@ -78,24 +81,25 @@ Public Class cSharePointConnection
     ''' when the site does not answer.
     ''' </summary>
     Public Function GetAllLists(ByVal strSiteURL As String) As Dictionary(Of String, cField)
+        On Error GoTo ERR_Renamed
         Dim dicLists As New Dictionary(Of String, cField)
         Dim objService As New ListService.Lists
         Connect(objService, strSiteURL, "Lists.asmx")
-        Try
-            For Each objNode As Xml.XmlNode In objService.GetListCollection().ChildNodes
-                If objNode.NodeType = Xml.XmlNodeType.Element Then
-                    Dim objList As New cField
-                    objList.sName = objNode.Attributes("Title").Value
-                    objList.GUID = objNode.Attributes("ID").Value
-                    objList.sURL = New Uri(New Uri(strSiteURL), objNode.Attributes("DefaultViewUrl").Value).AbsoluteUri
-                    dicLists.Add(objList.GUID, objList)
-                    dicListSites(objList.GUID) = strSiteURL
-                End If
-            Next
-            Return dicLists
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        For Each objNode As Xml.XmlNode In objService.GetListCollection().ChildNodes
+            If objNode.NodeType = Xml.XmlNodeType.Element Then
+                Dim objList As New cField
+                objList.sName = objNode.Attributes("Title").Value
+                objList.GUID = objNode.Attributes("ID").Value
+                objList.sURL = New Uri(New Uri(strSiteURL), objNode.Attributes("DefaultViewUrl").Value).AbsoluteUri
+                dicLists.Add(objList.GUID, objList)
+                dicListSites(objList.GUID) = strSiteURL
+            End If
+        Next
+        GetAllLists = dicLists
+        Exit Function
+
+ERR_Renamed:
+        GetAllLists = Nothing
     End Function
 
     ''' <summary>
@@ -105,22 +109,23 @@ Public Class cSharePointConnection
     ''' </summary>
     Public Function GetListFields(ByVal strList As String, ByVal blnWSDL As Boolean) As Dictionary(Of String, Xml.XmlNode)
         Dim dicFields As New Dictionary(Of String, Xml.XmlNode)
+        On Error GoTo ERR_Renamed
+        GetListFields = dicFields
         If blnWSDL And dicListSites.ContainsKey(strList) Then
             strListSiteURL = dicListSites(strList)
         End If
         ConnectLists(blnWSDL)
-        Try
-            For Each objField As Xml.XmlNode In objLists.GetList(strList).Item("Fields").ChildNodes
-                If objField.NodeType = Xml.XmlNodeType.Element Then
-                    If Not dicFields.ContainsKey(objField.Attributes("Name").Value) Then
-                        dicFields.Add(objField.Attributes("Name").Value, objField)
-                    End If
+        For Each objField As Xml.XmlNode In objLists.GetList(strList).Item("Fields").ChildNodes
+            If objField.NodeType = Xml.XmlNodeType.Element Then
+                If Not dicFields.ContainsKey(objField.Attributes("Name").Value) Then
+                    dicFields.Add(objField.Attributes("Name").Value, objField)
                 End If
-            Next
-        Catch ex As Exception
-            dicFields.Clear()
-        End Try
-        Return dicFields
+            End If
+        Next
+        Exit Function
+
+ERR_Renamed:
+        dicFields.Clear()
     End Function
 
     ''' <summary>
@@ -149,21 +154,3 @@ Public Class cSharePointConnection
     End Sub
 
 End Class
-
-Public Module mSharePointURL
-
-    ''' <summary>
-    ''' Splits a typed URL at "/Lists/": "http://host/sites/demo/Lists/Sales/AllItems.aspx" returns
-    ''' "http://host/sites/demo" and sets strListName to "Sales". Any other URL is the site itself,
-    ''' returned without its ending slash, and strListName is left as it is.
-    ''' </summary>
-    Public Function GetSiteURLAndListName(ByVal strURL As String, ByRef strListName As String) As String
-        Dim intLists As Integer = InStr(1, strURL, "/Lists/", CompareMethod.Text)
-        If intLists = 0 Then
-            Return fncClearEndSlash(strURL)
-        End If
-        strListName = Uri.UnescapeDataString(Split(Mid(strURL, intLists + 7), "/")(0))
-        Return Left(strURL, intLists - 1)
-    End Function
-
-End Module

@@ -1022,6 +1022,7 @@ L0:
 230:
         Else
 240:        Me.lblWarning.Text = "You need to include a few fields to continue!"
+            lblWarning.Visible = True
             GoTo L2
         End If
 
