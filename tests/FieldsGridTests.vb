@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports OLAPSPManager
 
 ''' <summary>
@@ -8,8 +7,9 @@ Imports OLAPSPManager
 Public Class FieldsGridTests
     Inherits SharePointSite
 
-    ' Select All, Manager unticked by a click, Sum chosen for ID with the drop-down still open:
-    ' Run Statistics stores exactly that, and a new Retrieve of the list puts it back into the grid.
+    ' Run Statistics with nothing included warns. Select All, Manager unticked by a click, Sum
+    ' chosen for ID with the drop-down still open: Run Statistics stores exactly that, and a new
+    ' Retrieve of the list puts it back into the grid.
     <Fact>
     Public Sub TickedFieldsAndChosenMeasureAreStoredAndRestored()
         ' Not shown: fMain's Load runs the trial check, which has run out for the test host's folder.
@@ -21,6 +21,8 @@ Public Class FieldsGridTests
         Dim hGrid As IntPtr = fps.Handle
         Assert.Equal({"ID", "Manager", "Region"}, {Cell(fps, 1, 1), Cell(fps, 1, 2), Cell(fps, 1, 3)})
 
+        frm.btnRunStatistics.PerformClick()
+        Assert.Equal("You need to include a few fields to continue!", frm.lblWarning.Text)
         frm.chkAll.Checked = True
         Dim rect As Rectangle = fps.GetCellDisplayRectangle(3, 1, False)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2, 0)
@@ -40,18 +42,5 @@ Public Class FieldsGridTests
         Assert.Equal({"1", "0", "1", "Sum"}, {Cell(fps, 4, 1), Cell(fps, 4, 2), Cell(fps, 4, 3), Cell(fps, 5, 1)})
         frm.Dispose()
     End Sub
-
-    ' Raises what a click raises on a control of a form that is not shown.
-    Private Sub Click(ByVal ctl As Control, ByVal e As EventArgs, ByVal ParamArray strMethods() As String)
-        For Each strMethod As String In strMethods
-            ctl.GetType.GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
-        Next
-    End Sub
-
-    Private Function Cell(ByVal fps As AxFPUSpreadADO.AxfpSpread, ByVal intCol As Integer, ByVal intRow As Integer) As String
-        Dim objValue As Object = Nothing
-        fps.GetText(intCol, intRow, objValue)
-        Return objValue
-    End Function
 
 End Class

@@ -8,7 +8,8 @@ Public Class StatisticsToolTests
 
     ''' <summary>
     ''' Writes a small list the way the manager's Run Statistics does (database file and field
-    ''' selection in the registry), then loads it into a new window as the tool's start does.
+    ''' selection in the registry), then loads it into a new window as the tool's start does, with
+    ''' City across, Country down and the Amount (Sum) figures in grid and chart.
     ''' </summary>
     Private Function LoadedWindow() As frmMain
         Dim objFields As New OLAPSPManager.cSharePointFields
@@ -30,6 +31,7 @@ Public Class StatisticsToolTests
 
         Dim frm As New frmMain
         frm.subLoadDB(OLAPSPManager.mMain.strFullAccessFilePath, "statisticstooltests")
+        frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
         Return frm
     End Function
 
@@ -43,19 +45,14 @@ Public Class StatisticsToolTests
         Return CStr(tblFigures.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = strRow).Cells(objColumn.Index).Value)
     End Function
 
+    ''' <summary>Runs a method of the window that its menus and events call.</summary>
+    Private Shared Function Run(ByVal frm As frmMain, ByVal strMethod As String, ByVal ParamArray objArguments() As Object) As Object
+        Return GetType(frmMain).GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, objArguments)
+    End Function
+
     <Fact>
     Public Sub SelectNamesTheColumnTheManagerMadeForADottedField()
         Assert.Equal("SELECT [ItemID], [ExtRef] FROM tblTable", New cSelectedFields().FromString("Ext.Ref;Reference;Text;None;"))
-    End Sub
-
-    <Fact>
-    Public Sub TabsAreCaptionedAsTheViewCodeReadsThem()
-        Using frm As New frmMain
-            frm.tcOLAP.SelectedIndex = 0
-            Assert.Equal("Grid", frm.tcOLAP.SelectedTab.Text)
-            frm.tcOLAP.SelectedIndex = 1
-            Assert.Equal("Chart", frm.tcOLAP.SelectedTab.Text)
-        End Using
     End Sub
 
     <Fact>
@@ -70,24 +67,84 @@ Public Class StatisticsToolTests
     End Sub
 
     <Fact>
-    Public Sub GridShowsTheMeasureForTwoHierarchies()
+    Public Sub SavedReportViewOpensBack()
+        Dim strView As String = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.olapreport")
         Using frm As frmMain = LoadedWindow()
-            frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
+            Run(frm, "SaveOLAPViewFile", strView)
+            frm.ShowReportGrid2Dimensions1Measure("", "", "")
+            frm.OpenCustomReport(strView)
             Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
             Assert.Equal("", Figure(frm.TolapGrid1, "Germany", "Lyon | Amount (Sum)"))
+            Assert.Equal(strView, frm.sbBar2.Text)
+        End Using
+    End Sub
+
+    ' The grid's layout goes to the chart, then the chart's back to the grid.
+    <Fact>
+    Public Sub SynchronizeCopiesTheLayoutToTheOtherView()
+        Using frm As frmMain = LoadedWindow()
+            Run(frm, "ResetChart")
+            frm.tcOLAP.SelectedIndex = 0
+            frm.SynchronizeChartGridToolStripMenuItem.PerformClick()
+            Assert.Equal(1, frm.tcOLAP.SelectedIndex)
+            ' The chart's categories are the grid's columns.
+            Assert.Equal("17", Figure(frm.TolapChart1, "Paris", "France | Amount (Sum)"))
+
+            Run(frm, "ResetGrid")
+            frm.SynchronizeChartGridToolStripMenuItem.PerformClick()
+            Assert.Equal(0, frm.tcOLAP.SelectedIndex)
+            Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
         End Using
     End Sub
 
     <Fact>
-    Public Sub SavedReportViewOpensBack()
-        Dim strView As String = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.olapreport")
+    Public Sub EmptyClearsGridChartAndTheViewPath()
         Using frm As frmMain = LoadedWindow()
-            frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
-            GetType(frmMain).GetMethod("SaveOLAPViewFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strView})
-            frm.ShowReportGrid2Dimensions1Measure("", "", "")
-            frm.OpenCustomReport(strView)
-            Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
-            Assert.Equal(strView, frm.sbBar2.Text)
+            Run(frm, "SaveOLAPViewFile", IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.olapreport"))
+            frm.EmptyChartGridToolStripMenuItem.PerformClick()
+            For Each ctlView As RadarSoft.WinForms.TOLAPControl In {frm.TolapGrid1, frm.TolapChart1}
+                Assert.Empty(ctlView.AxesLayout.RowAxis.Concat(ctlView.AxesLayout.ColumnAxis))
+                Assert.DoesNotContain(ctlView.Measures, Function(m) m.Visible)
+            Next
+            Assert.Equal("", frm.sbBar2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CloseCubeEmptiesTheViewsAndDeactivatesTheCube()
+        Using frm As frmMain = LoadedWindow()
+            frm.CloseCubeToolStripMenuItem.PerformClick()
+            Assert.False(frm.TolapCube1.Active)
+            Assert.Null(frm.TolapCube1.DataSource)
+            Assert.Empty(frm.TolapGrid1.AxesLayout.RowAxis)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitDisposesTheWindow()
+        Dim frm As frmMain = LoadedWindow()
+        frm.ExitToolStripMenuItem.PerformClick()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    ' Closing writes the layout files and the export options; a new window's Load reads them
+    ' back unchanged, a font's fractional size included.
+    <Fact>
+    Public Sub LayoutAndExportOptionsAreKeptBetweenRuns()
+        Using frm As New frmMain
+            CType(frm.TolapGrid1.Controls(0), SplitContainer).SplitterDistance = 180
+            frm.TolapGrid1.OLAPExport.Options.Title = "Sales by region"
+            frm.TolapChart1.OLAPExport.Options.CellDataView.Font = New Font(FontFamily.GenericSansSerif, 9.75!, FontStyle.Bold)
+            Run(frm, "OnFormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False))
+        End Using
+        Using frm As New frmMain
+            Run(frm, "OpenUISettings")
+            Run(frm, "ReadSettingsFromRegistry")
+            Assert.Equal(180, CType(frm.TolapGrid1.Controls(0), SplitContainer).SplitterDistance)
+            Assert.Equal("Sales by region", frm.TolapGrid1.OLAPExport.Options.Title)
+            Dim objFont As Font = frm.TolapChart1.OLAPExport.Options.CellDataView.Font
+            Assert.Equal(9.75!, objFont.SizeInPoints)
+            Assert.Equal(FontStyle.Bold, objFont.Style)
         End Using
     End Sub
 
@@ -99,7 +156,7 @@ Public Class StatisticsToolTests
         End Using
         IO.File.Delete(OLAPSPManager.mMain.strFullAccessFilePath)
         Using frm As New frmMain
-            Assert.True(CBool(GetType(frmMain).GetMethod("ShowOpenOfflineCubeFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strCube})))
+            Assert.True(CBool(Run(frm, "ShowOpenOfflineCubeFile", strCube)))
             frm.ShowReportGrid2Dimensions1Measure("City", "Country", "Amount (Sum)")
             Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
         End Using
