@@ -12,7 +12,7 @@ Public Class DatabaseTests
         Dim objFields As New cSharePointFields
         objFields.FromString("Title;Title;Text;None;:Amount;Amount;Number;Sum;:Cost;Cost;Currency;Sum;:" &
                              "Due;Due;DateTime;None;:Done;Done;Boolean;None;:" &
-                             "Ratio;Ratio;Number;Sum;CALCULATED(IIf(Cost>0,Amount / Cost, 0)) AS [Ratio]|Amount,Cost|0|DIVIDE")
+                             "Ratio;Ratio;Number;Sum;CALCULATED(IIf(Cost<>0,Amount / Cost, 0)) AS [Ratio]|Amount,Cost|0|DIVIDE")
         Dim xmlRows As New Xml.XmlDocument
         xmlRows.LoadXml("<data><row ows_Title=""O'Brien"" ows_Amount=""4"" ows_Cost=""0"" ows_Due=""2024-03-01 10:30:00"" ows_Done=""1""/>" &
                         "<row ows_Title="""" ows_Amount=""5"" ows_Cost=""2"" ows_Due=""2023-12-31 00:00:00"" ows_Done=""0""/></data>")
@@ -26,7 +26,7 @@ Public Class DatabaseTests
         dicItems.Add("3", Nothing)
 
         strFullAccessFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "DatabaseTests.mdb")
-        subFillDataToDB(dicItems, objFields, New ProgressBar, New Label, False)
+        Assert.True(subFillDataToDB(dicItems, objFields, New ProgressBar, New Label, False))
 
         Dim objConnection As New OleDb.OleDbConnection
         objConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFullAccessFilePath

@@ -40,6 +40,16 @@ Public Class FieldsGridTests
         Assert.Equal("ID;ID;Counter;Sum;:Title;Region;Text;;", ReadFieldsFromRegistry(strListURL))
         Click(frm.cmdLoadURL, EventArgs.Empty, "OnClick")
         Assert.Equal({"1", "0", "1", "Sum"}, {Cell(fps, 4, 1), Cell(fps, 4, 2), Cell(fps, 4, 3), Cell(fps, 5, 1)})
+
+        ' A run that fails, the site no longer answering, is reported and leaves Run Statistics working.
+        objServer.Stop()
+        AnswerDialog(Of frmErrorReport)(Sub(f) f.cmdClose.PerformClick())
+        frm.btnRunStatistics.PerformClick()
+        frm.lblWarning.Text = ""
+        frm.chkAll.Checked = True
+        frm.chkAll.Checked = False
+        frm.btnRunStatistics.PerformClick()
+        Assert.Equal("You need to include a few fields to continue!", frm.lblWarning.Text)
         frm.Dispose()
     End Sub
 

@@ -87,6 +87,9 @@ Public Class ManagerTests
         Dim objSelected As New cSharePointFields
         objSelected.FromArray(objRows, objListFields)
         Assert.Equal({"Geo", "Region_x", "Prod"}, objSelected.dicList.Keys)
+        ' ToArray's rows, their flags numbers, read back.
+        objSelected.FromArray(objListFields.ToArray, objListFields)
+        Assert.Equal({"Region_x", "Prod", "Qty"}, objSelected.dicList.Keys)
     End Sub
 
     ''' <summary>
@@ -109,7 +112,7 @@ Public Class ManagerTests
         frm.cboThird.SelectedItem = "Cost"
         frm.optPrecedence2.Checked = True
         frm.cmdAdd.PerformClick()
-        Assert.Equal("CALCULATED(IIf(Cost>0,Amt + (Qty / Cost), 0)) AS [Ratio]|Amt,Qty,Cost|1|ADD,DIVIDE", frm.CalculatedFormula)
+        Assert.Equal("CALCULATED(IIf(Cost<>0,Amt + (Qty / Cost), 0)) AS [Ratio]|Amt,Qty,Cost|1|ADD,DIVIDE", frm.CalculatedFormula)
         frm.Close()
     End Sub
 

@@ -26,15 +26,20 @@ Public Class SharePointTests
         Return colTree
     End Function
 
-    ' A site URL gives the tree of the site, its sub-site and their lists, and goes into the
-    ' recent URLs; a list URL naming no list of the site falls back to that tree.
+    ' A site URL gives the tree of the site, its sub-site and their lists, and goes first into the
+    ' recent URLs, which keep the newest 20; a list URL naming no list of the site falls back to
+    ' that tree.
     <Fact>
     Public Sub RetrieveShowsTheSiteTreeAndKeepsTheURL()
         Dim strSite As String = strBase & "/sites/demo"
+        WriteToRegistry(RegistryHive.CurrentUser, "Software\PeldeNor\OSS", "URLsList",
+                        String.Join(vbCrLf, Enumerable.Range(1, 20).Select(Function(i) "http://127.0.0.1/old" & i)))
         Using frm As fMain = Retrieve(strSite)
             Dim colTree As String() = {"Demo Sales", "Demo Sales > Regions", "Demo Sales > Sales", "Demo Sales > Support Team", "Support Team > Issues"}
             Assert.Equal(colTree, TreeOf(frm.tvSites.Nodes))
-            Assert.Contains(LCase(strSite), frm.txtURL.Items.Cast(Of String))
+            Dim colURLs As String() = frm.txtURL.Items.Cast(Of String).ToArray()
+            Assert.Equal({LCase(strSite), "http://127.0.0.1/old1"}, colURLs.Take(2))
+            Assert.Equal({20, "http://127.0.0.1/old19"}, {colURLs.Length, colURLs.Last})
 
             frm.txtURL.Text = strSite & "/Lists/NoSuch/AllItems.aspx"
             Click(frm.cmdLoadURL, EventArgs.Empty, "OnClick")

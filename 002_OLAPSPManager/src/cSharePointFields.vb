@@ -90,8 +90,8 @@ ERR_Renamed:
 
 					With objField
 						' CBool("") would raise and end the whole load, so an empty flag counts as
-						' unselected.
-						If varArray(lngIdx, 3) = "" Then
+						' unselected. CStr lets ToArray's numeric flags be compared with "".
+						If CStr(varArray(lngIdx, 3)) = "" Then
 							varArray(lngIdx, 3) = 0
 						End If
 

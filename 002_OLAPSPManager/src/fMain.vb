@@ -418,12 +418,14 @@ L0:
 150:    End If
 
 160:    If bNew Then
-170:        iUbound = UBound(arrSplit)
+        ' iUbound counts the earlier URLs kept: the newest 19, so the list holds 20 at most.
+170:        iUbound = 0
 180:        strRegistry = ""
 
 190:        For Each strValue In arrSplit
 200:            If strValue <> "" Then
 210:                If iUbound < 19 Then
+                        iUbound = iUbound + 1
 220:                    If strRegistry = "" Then
 230:                        strRegistry = LCase(strValue)
 240:                    Else
@@ -1096,7 +1098,8 @@ L0:
 700:        Call subFillDataToDB(dicRS, tmpFields, Me.pb, lblProgressMain, blnStatisticsMode)
             dicRS.Clear()
 710:    End If
-' Also reached by the early exits for an empty selection and a cancelled save dialog.
+' Also reached by the early exits for an empty selection and a cancelled save dialog, and after
+' a handled error.
 L2:
 720:    tmpFields = Nothing
 770:    Me.pWait.Visible = False
@@ -1107,6 +1110,7 @@ L2:
 800:    Exit Sub
 L3:
 810:    Call subGlobalErrorHandler(Err.Description & vbCrLf & lItem, Err.Number, Erl, "fMain.GetDataToDB")
+        Resume L2
     End Sub
 
 #End Region

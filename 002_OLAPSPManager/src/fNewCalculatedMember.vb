@@ -23,7 +23,7 @@ Public Class fNewCalculatedMember
 
 60:     If optPrecedence1.Checked Then
 70:         If strOperator1 = "/" Then
-80:             strSecondString = "IIf(" & strSecondOperandCaption & ">0," & strFirstOperandCaption & " " & strOperator1 & " " & strSecondOperandCaption & ", 0)"
+80:             strSecondString = "IIf(" & strSecondOperandCaption & "<>0," & strFirstOperandCaption & " " & strOperator1 & " " & strSecondOperandCaption & ", 0)"
 90:         Else
 100:            strSecondString = "(" & strFirstOperandCaption & " " & strOperator1 & " " & strSecondOperandCaption & ")"
 110:        End If
@@ -37,14 +37,14 @@ Public Class fNewCalculatedMember
 
 180:            If optPrecedence1.Checked Then
 190:                If strSecondOperator = "/" Then
-200:                    strSecondString = "IIf(" & strThirdOperandCaption & ">0," & strSecondString & " " & strSecondOperator & _
+200:                    strSecondString = "IIf(" & strThirdOperandCaption & "<>0," & strSecondString & " " & strSecondOperator & _
                                             " " & strThirdOperandCaption & ", 0)"
 210:                Else
 220:                    strSecondString = strSecondString & " " & strSecondOperator & " " & strThirdOperandCaption
 230:                End If
 240:            Else
 250:                If strSecondOperator = "/" Then
-260:                    strSecondString = "IIf(" & strThirdOperandCaption & ">0," & strSecondString & " " & strSecondOperator & _
+260:                    strSecondString = "IIf(" & strThirdOperandCaption & "<>0," & strSecondString & " " & strSecondOperator & _
                                             " " & strThirdOperandCaption & "), 0)"
 270:                Else
 280:                    strSecondString = strSecondString & " " & strSecondOperator & " " & strThirdOperandCaption & ")"

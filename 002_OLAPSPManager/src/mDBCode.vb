@@ -139,9 +139,12 @@ Module mDBCode
         rsNewTickets = Nothing
         value = Nothing
 
+        subFillDataToDB = True
         Exit Function
 Error_Handler:
         subFillDataToDB = False
+        ' Closing the connection closes its recordset too and releases the file.
+        Call subCloseConnection()
         subGlobalErrorHandler(Err.Description, Err.Number, Erl, "DBHelper.FillData")
     End Function
 
@@ -313,6 +316,7 @@ Error_Handler:
                 Err.Clear()
                 Call subEnd()
             End If
+            On Error GoTo Error_Handler
         End If
 
         ' dbVersion40 produces the Jet 4 format that the Jet 4.0 OLE DB provider in

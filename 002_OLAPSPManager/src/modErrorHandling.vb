@@ -7,6 +7,8 @@ Module modErrorHandling
     Private oua As Object
 
     Public Sub subGlobalErrorHandler(ByVal strErrorDescription As String, ByVal intErrorNumber As Long, ByVal intErrorLine As Integer, ByVal strSubRoutine As String)
+        ' Read before On Error GoTo, which clears the caller's error.
+        Dim strSource As String = Err.Source
         On Error GoTo EH
         Err.Clear()
 
@@ -14,7 +16,7 @@ Module modErrorHandling
         strMessage = "In Outlook version: " & OutlookVersion()
         strMessage = strMessage & vbNewLine & "At Line: " & CStr(intErrorLine)
         strMessage = strMessage & vbNewLine & "In Function: " & strSubRoutine
-        strMessage = strMessage & vbNewLine & "Source: " & Err.Source
+        strMessage = strMessage & vbNewLine & "Source: " & strSource
         strMessage = strMessage & vbNewLine & "Exception Number: " & CStr(intErrorNumber)
         strMessage = strMessage & vbNewLine & "Exception Description: " & strErrorDescription
         strMessage = strMessage & vbNewLine & "OS:" & My.Computer.Info.OSVersion & " (" & My.Computer.Info.OSPlatform & ")" & vbNewLine & vbNewLine
