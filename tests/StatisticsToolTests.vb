@@ -76,6 +76,13 @@ Public Class StatisticsToolTests
             Assert.Equal("17", Figure(frm.TolapGrid1, "France", "Paris | Amount (Sum)"))
             Assert.Equal("", Figure(frm.TolapGrid1, "Germany", "Lyon | Amount (Sum)"))
             Assert.Equal(strView, frm.sbBar2.Text)
+
+            ' Save As cancelled writes nothing, not even to the file the dialog chose before.
+            IO.File.Delete(strView)
+            frm.SaveFileDialog1.FileName = strView
+            SharePointSite.AnswerDialog(Of Form)(Sub(f) f.Close())
+            frm.SaveOLAPViewAsToolStripMenuItem.PerformClick()
+            Assert.False(IO.File.Exists(strView))
         End Using
     End Sub
 
@@ -128,9 +135,11 @@ Public Class StatisticsToolTests
     End Sub
 
     ' Closing writes the layout files and the export options; a new window's Load reads them
-    ' back unchanged, a font's fractional size included.
+    ' back unchanged, a font's fractional size included, in a locale with a decimal comma too.
     <Fact>
     Public Sub LayoutAndExportOptionsAreKeptBetweenRuns()
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Using frm As New frmMain
             CType(frm.TolapGrid1.Controls(0), SplitContainer).SplitterDistance = 180
             frm.TolapGrid1.OLAPExport.Options.Title = "Sales by region"
@@ -146,12 +155,19 @@ Public Class StatisticsToolTests
             Assert.Equal(9.75!, objFont.SizeInPoints)
             Assert.Equal(FontStyle.Bold, objFont.Style)
         End Using
+        Threading.Thread.CurrentThread.CurrentCulture = objCulture
     End Sub
 
     <Fact>
     Public Sub OfflineCubeOpensWithoutTheDatabase()
         Dim strCube As String = IO.Path.Combine(IO.Path.GetTempPath(), "StatisticsToolTests.offlinecube")
+        IO.File.Delete(strCube)
         Using frm As frmMain = LoadedWindow()
+            ' A cancelled Generate Offline Cube writes nothing, not even to the file chosen before.
+            frm.SaveFileDialog1.FileName = strCube
+            SharePointSite.AnswerDialog(Of Form)(Sub(f) f.Close())
+            frm.GenerateOfflineCubeToolStripMenuItem.PerformClick()
+            Assert.False(IO.File.Exists(strCube))
             frm.TolapCube1.SaveCompressed(strCube)
         End Using
         IO.File.Delete(OLAPSPManager.mMain.strFullAccessFilePath)

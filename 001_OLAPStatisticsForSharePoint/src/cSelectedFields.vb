@@ -96,7 +96,9 @@ Public Class cSelectedFields
             End If
         End If
 
-700:    strSelectString = "SELECT [ItemID], " & strFieldNamesPart & " FROM tblTable"
+        ' With no column collected (only composite fields), the key stands alone.
+        If strFieldNamesPart <> "" Then strFieldNamesPart = ", " & strFieldNamesPart
+700:    strSelectString = "SELECT [ItemID]" & strFieldNamesPart & " FROM tblTable"
 710:    FromString = strSelectString
 720:    objNewSelectedField = Nothing
         Exit Function

@@ -63,6 +63,8 @@ Public Class frmMain
 
 140:
             Dim allparamsplit As Object = Split(rawstring, "|")
+            ' With no "|" there is no database path: the guard below then asks for the Manager.
+            rawstring = ""
 150:
             ' The first piece is the site and every later piece overwrites rawstring, so the
             ' database path is the last piece.
@@ -885,9 +887,10 @@ L0:
 60:
                 .Multiselect = False
 70:
-                .ShowDialog()
+                If .ShowDialog() = DialogResult.OK Then
 80:
-                strT = .FileName
+                    strT = .FileName
+                End If
             End With
 8100:
         Else
@@ -953,9 +956,10 @@ L0:
 50:
             .Multiselect = False
 60:
-            .ShowDialog()
+            If .ShowDialog() = DialogResult.OK Then
 70:
-            strT = .FileName
+                strT = .FileName
+            End If
         End With
 90:
         If strT <> "" Then
@@ -1102,9 +1106,10 @@ L0:
             .FilterIndex = 0
 50:                .OverwritePrompt = True
 60:
-            .ShowDialog()
+            If .ShowDialog() = DialogResult.OK Then
 70:
-            strT = .FileName
+                strT = .FileName
+            End If
         End With
 100:
         ShowSaveReportViewToFile = strT
@@ -1338,8 +1343,9 @@ L0:
             End If
 40:            .FilterIndex = 0
 50:            .OverwritePrompt = True
-60:            .ShowDialog()
-70:            strT = .FileName
+60:            If .ShowDialog() = DialogResult.OK Then
+70:                strT = .FileName
+            End If
         End With
 80:        ShowSaveOfflineCubeToFile = strT
 100:
@@ -1577,18 +1583,19 @@ L0:
     End Sub
     ''' <summary>
     ''' Format is "family,size,style,unit", e.g. "Tahoma,8.25,1,3" for 8.25-point bold with point
-    ''' units. GetFontFromString must split the same four parts in the same order.
+    ''' units, the size with a dot in any locale. GetFontFromString must split the same four parts
+    ''' in the same order.
     ''' </summary>
     Private Function FontToString(ByVal oFont As Font) As String
         On Error Resume Next
 
-1:        FontToString = oFont.FontFamily.Name & "," & oFont.SizeInPoints & "," & CInt(oFont.Style) & "," & CInt(oFont.Unit)
+1:        FontToString = oFont.FontFamily.Name & "," & oFont.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture) & "," & CInt(oFont.Style) & "," & CInt(oFont.Unit)
 
         Err.Clear()
     End Function
     ''' <summary>
-    ''' The size is read back as the number FontToString wrote, so 8.25 stays 8.25. An empty or
-    ''' short string fails the whole Font line and returns Nothing.
+    ''' The size is read back as the number FontToString wrote, with a dot in any locale, so 8.25
+    ''' stays 8.25. An empty or short string fails the whole Font line and returns Nothing.
     ''' </summary>
     Private Function GetFontFromString(ByVal strFontString As String) As Font
         On Error Resume Next
@@ -1597,7 +1604,7 @@ L0:
 
         utemp = Split(strFontString, ",")
 
-        oFont = New Font(CStr(utemp(0)), CSng(utemp(1)), CInt(utemp(2)), CInt(utemp(3)))
+        oFont = New Font(CStr(utemp(0)), CSng(Val(utemp(1))), CInt(utemp(2)), CInt(utemp(3)))
         GetFontFromString = oFont
 
         Err.Clear()
