@@ -133,7 +133,7 @@ ShowError:
                             ' 'OBrien'. Booleans become -1 or 0, and dates become # literals in
                             ' the current culture's format.
                             Case dao.DataTypeEnum.dbText, dao.DataTypeEnum.dbMemo
-100:                            varItem = "'" & CStr(Replace(varItem, "'", "")) & "'"
+100:                            varItem = "'" & Replace(varItem, "'", "") & "'"
 110:                        Case dao.DataTypeEnum.dbBoolean
 120:                            varItem = CInt(CBool(varItem))
 130:                        Case dao.DataTypeEnum.dbCurrency

@@ -203,18 +203,18 @@ Error_Handler:
         On Error GoTo Error_Handler
 
         Dim intCounter As Integer
-        Dim strDatabaseMode As String
+        Dim strConnectionString As String
 
-        strDatabaseMode = ""
+        strConnectionString = ""
         If adcConnection Is Nothing Then
-            strDatabaseMode = fncGetConnection
+            strConnectionString = fncGetConnection
         End If
 
 TryAgain:
-        If strDatabaseMode <> "" Then
+        If strConnectionString <> "" Then
             adcConnection = fncCreateObject("ADODB.Connection")
             With adcConnection
-                .ConnectionString = strDatabaseMode
+                .ConnectionString = strConnectionString
                 ' Connect to the database.
                 .Open()
             End With
@@ -274,13 +274,13 @@ Error_Handler:
     Public Function fncCreateObject(ByVal strClass As String) As Object
         ' Every creation error is swallowed; callers must test the result for Nothing.
         On Error Resume Next
-        Dim objASH As Object
+        Dim objInstance As Object
 
-        objASH = CreateObject(strClass)
+        objInstance = CreateObject(strClass)
         Err.Clear()
 
-        If Not objASH Is Nothing Then
-            fncCreateObject = objASH
+        If Not objInstance Is Nothing Then
+            fncCreateObject = objInstance
         Else
             fncCreateObject = Nothing
         End If
@@ -297,11 +297,11 @@ Error_Handler:
         On Error GoTo Error_Handler
 
         Dim db As dao.Database
-        Dim dao1Engine As Object
+        Dim objDBEngine As Object
         Dim dtdTickets As dao.TableDef
 
-        dao1Engine = GetDBEngineObject()
-        If dao1Engine Is Nothing Then
+        objDBEngine = GetDBEngineObject()
+        If objDBEngine Is Nothing Then
             fncCreateDatabase = False
             Exit Function
         End If
@@ -321,7 +321,7 @@ Error_Handler:
 
         ' dbVersion40 produces the Jet 4 format that the Jet 4.0 OLE DB provider in
         ' fncGetConnection opens.
-        db = dao1Engine.CreateDatabase(strPath, ";LANGID=0x0409;CP=1252;COUNTRY=0", dao.DatabaseTypeEnum.dbVersion40)
+        db = objDBEngine.CreateDatabase(strPath, ";LANGID=0x0409;CP=1252;COUNTRY=0", dao.DatabaseTypeEnum.dbVersion40)
 
         ' The key column ItemID is an autoincrement Long, so rows added in subFillDataToDB are
         ' numbered by the database.
@@ -346,7 +346,7 @@ Error_Handler:
         fncCreateDatabase = True
         dtdTickets = Nothing
         db = Nothing
-        dao1Engine = Nothing
+        objDBEngine = Nothing
         Exit Function
 Error_Handler:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl, "DB.CreateDB")
@@ -437,7 +437,7 @@ Error_Handler:
 
         Dim tdfNew As dao.TableDef
         Dim fldID As dao.Field
-        Dim prpForeignKey As dao.Property
+        Dim prpCaption As dao.Property
         Dim idxPrimaryKey As dao.Index
 
         tdfNew = db.CreateTableDef(strTableName)
@@ -451,8 +451,8 @@ Error_Handler:
         db.TableDefs.Append(tdfNew)
 
         If strIDCaption <> "" Then
-            prpForeignKey = fldID.CreateProperty("Caption", dao.DataTypeEnum.dbMemo, strIDCaption)
-            fldID.Properties.Append(prpForeignKey)
+            prpCaption = fldID.CreateProperty("Caption", dao.DataTypeEnum.dbMemo, strIDCaption)
+            fldID.Properties.Append(prpCaption)
         End If
 
         idxPrimaryKey = tdfNew.CreateIndex("PrimaryKey")
@@ -470,7 +470,7 @@ Error_Handler:
         'Clearing Objects
         tdfNew = Nothing
         fldID = Nothing
-        prpForeignKey = Nothing
+        prpCaption = Nothing
         idxPrimaryKey = Nothing
 
         Exit Function

@@ -7,7 +7,7 @@ Module mFileHandling
     ''' </summary>
     Public Function GetDBEngineObject(Optional ByVal blnWarningIfFailed As Boolean = True) As Object
         Dim intJOEcounter As Integer
-        Dim ojbADO1Engine As Object
+        Dim objDBEngine As Object
 
         'Microsoft DAO 3.6 Object Library - dao360.dll      - Access 97
         'Microsoft DAO 3.6 Object Library - dao360.dll      - Access 2000, 2002
@@ -23,27 +23,27 @@ Module mFileHandling
             On Error Resume Next
 
             'ACCESS 2007
-            ojbADO1Engine = fncCreateObject("DAO.DBEngine.120")
+            objDBEngine = fncCreateObject("DAO.DBEngine.120")
 
             Err.Clear()
-            If ojbADO1Engine Is Nothing Then
+            If objDBEngine Is Nothing Then
                 'DAO & JET 4
                 On Error Resume Next
 
-                ojbADO1Engine = fncCreateObject("DAO.DBEngine.36")
+                objDBEngine = fncCreateObject("DAO.DBEngine.36")
                 Err.Clear()
-                If ojbADO1Engine Is Nothing Then
+                If objDBEngine Is Nothing Then
                     'DAO & JET 3.5
                     On Error Resume Next
 
-                    ojbADO1Engine = fncCreateObject("DAO.DBEngine.35")
+                    objDBEngine = fncCreateObject("DAO.DBEngine.35")
                     Err.Clear()
                 End If
             End If
             Err.Clear()
             ' A second pass through the chain happens only when the first found no engine; after
             ' that the loop always exits.
-            If intJOEcounter = 0 And ojbADO1Engine Is Nothing Then
+            If intJOEcounter = 0 And objDBEngine Is Nothing Then
                 intJOEcounter = intJOEcounter + 1
             Else
                 Exit Do
@@ -52,12 +52,12 @@ Module mFileHandling
 
         ' The warning is optional so callers can probe for DAO silently.
         If blnWarningIfFailed Then
-            If ojbADO1Engine Is Nothing Then
+            If objDBEngine Is Nothing Then
                 MsgBox("Problem with Data Access Libraries! Either they are corrupted or not installed!", MsgBoxStyle.Critical, "OLAP Statistics and Reporting for SharePoint")
             End If
         End If
 
-        Return ojbADO1Engine
+        Return objDBEngine
     End Function
 
 End Module
