@@ -52,7 +52,7 @@ L0:
         Call subGlobalErrorHandler(Err.Description, Err.Number, Erl, "fMain.GetParentSiteURL")
     End Function
 #Region "Treeview"
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoadURL.Click
+    Private Sub cmdLoadURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoadURL.Click
         Dim intCounter As Integer
         On Error GoTo L3
         objSharePoint = New cSharePointConnection
@@ -396,7 +396,7 @@ L0:
         Dim strKey As String = "URLsList"
         Dim strRegistry As String
         Dim bNew As Boolean
-        Dim iUbound As Integer
+        Dim iCount As Integer
         ' Split of an empty string yields one empty element, which the <> "" checks skip.
         Dim arrSplit, strValue As Object
 
@@ -418,14 +418,14 @@ L0:
 150:    End If
 
 160:    If bNew Then
-        ' iUbound counts the earlier URLs kept: the newest 19, so the list holds 20 at most.
-170:        iUbound = 0
+        ' iCount counts the earlier URLs kept: the newest 19, so the list holds 20 at most.
+170:        iCount = 0
 180:        strRegistry = ""
 
 190:        For Each strValue In arrSplit
 200:            If strValue <> "" Then
-210:                If iUbound < 19 Then
-                        iUbound = iUbound + 1
+210:                If iCount < 19 Then
+                        iCount = iCount + 1
 220:                    If strRegistry = "" Then
 230:                        strRegistry = LCase(strValue)
 240:                    Else
@@ -592,7 +592,7 @@ L0:
 150:        .Col = 5
 160:        .CellType = 8
 170:        .TypeHAlign = 2
-180:        .ButtonDrawMode = 4
+180:        .ButtonDrawMode = SS_BDM_CURRENT_ROW
 190:        .UserColAction = 1
             .ScrollBarExtMode = True
 
@@ -718,7 +718,7 @@ L0:
             ' the end of the method, so later errors in this method are skipped rather than routed
             ' to L3.
             Dim strFieldData = Nothing
-            Dim strFieldType = Nothing
+            Dim strMeasure = Nothing
             On Error Resume Next
 260:        Me.fps.GetText(2, lRow, strFieldData)
             Err.Clear()
@@ -737,11 +737,11 @@ L0:
             ' Column 3 holds the internal name. GetMeasureField uses it to put the saved measure,
             ' restored by SetSelectedFields, into column 5.
             strFieldData = Nothing
-            strFieldType = Nothing
+            strMeasure = Nothing
 
 360:        Me.fps.GetText(3, lRow, strFieldData)
-370:        strFieldType = GetMeasureField(strFieldData.ToString)
-380:        Me.fps.SetText(5, lRow, strFieldType)
+370:        strMeasure = GetMeasureField(strFieldData.ToString)
+380:        Me.fps.SetText(5, lRow, strMeasure)
 390:    Next
 400:    Call Me.EnableBlockMode(Me.fps.MaxRows)
 410:    Me.fps.BackColorStyle = 3
@@ -1497,13 +1497,13 @@ L0:
         Dim strFX As String
         Dim strField As String
         Dim objarr As Object
-        Dim intPresedence As Integer
+        Dim intPrecedence As Integer
         ' Composite: "COMPOSITE(" and every ")" are removed, the rest is split at "|", and the
         ' first part is split at commas into up to five field names, e.g. "COMPOSITE(Region,City)"
         ' gives Region and City. Calculated: parts 1, 2 and 3 after splitting at "|" are the
         ' comma-separated field names, the precedence and the comma-separated operators. For
         ' "X|A,B|0|+" that is fields A and B, precedence 0 and operator +.
-        Dim objFirstParenthesis, objFourthParenthesis, objFifthParenthesis, objOperators As Object
+        Dim objDimensionFields, objCalculatedFields, objFormulaParts, objOperators As Object
         Dim strTemp = Nothing
 20:     If fps.GetText(6, e.Row, strTemp) Then
 
@@ -1512,7 +1512,7 @@ L0:
 40:             strFX = Replace(strTemp, "COMPOSITE(", "")
 50:             strFX = Replace(strFX, ")", "")
 60:             objarr = Split(strFX, "|")
-70:             objFirstParenthesis = Split(objarr(0), ",")
+70:             objDimensionFields = Split(objarr(0), ",")
 80:
 90:             fNewDimension.LoadTextFields(objListFields)
 100:            With fNewDimension
@@ -1523,7 +1523,7 @@ L0:
 130:                .txtDimensionName.Text = strTemp
 
 140:                On Error Resume Next
-150:                strField = objFirstParenthesis(0)
+150:                strField = objDimensionFields(0)
 160:                If strField <> "" Then
 170:                    .cboField1.SelectedItem = strField
 180:                End If
@@ -1531,7 +1531,7 @@ L0:
 200:                Err.Clear()
 
 210:                On Error Resume Next
-220:                strField = objFirstParenthesis(1)
+220:                strField = objDimensionFields(1)
 230:                If strField <> "" Then
                         ' Each combo is enabled only when its slot has a value. A missing array
                         ' index raises under Resume Next, strField keeps the "" set after the
@@ -1543,7 +1543,7 @@ L0:
 270:                Err.Clear()
 
 280:                On Error Resume Next
-290:                strField = objFirstParenthesis(2)
+290:                strField = objDimensionFields(2)
 300:                If strField <> "" Then
                         .cboField3.Enabled = True
 310:                    .cboField3.SelectedItem = strField
@@ -1552,7 +1552,7 @@ L0:
 340:                Err.Clear()
 
 350:                On Error Resume Next
-360:                strField = objFirstParenthesis(3)
+360:                strField = objDimensionFields(3)
 370:                If strField <> "" Then
                         .cboField4.Enabled = True
 380:                    .cboField4.SelectedItem = strField
@@ -1561,7 +1561,7 @@ L0:
 410:                Err.Clear()
 
 420:                On Error Resume Next
-430:                strField = objFirstParenthesis(4)
+430:                strField = objDimensionFields(4)
 440:                If strField <> "" Then
                         .cboField5.Enabled = True
 450:                    .cboField5.SelectedItem = strField
@@ -1573,7 +1573,7 @@ L0:
 500:            End With
 510:            strName = fNewDimension.DimensionName
 520:            strValue = fNewDimension.DimensionFields
-530:            strFormula = CStr(fNewDimension.Formula)
+530:            strFormula = fNewDimension.Formula
 540:            On Error Resume Next
 550:            fNewDimension.Dispose()
 560:            fNewDimension = Nothing
@@ -1601,13 +1601,13 @@ L0:
 760:            End If
 770:
             ElseIf InStr(strTemp, "CALCULATED") > 0 Then
-780:            objFifthParenthesis = Split(strTemp, "|")
-790:            objFourthParenthesis = Split(objFifthParenthesis(1), ",")
+780:            objFormulaParts = Split(strTemp, "|")
+790:            objCalculatedFields = Split(objFormulaParts(1), ",")
 
 800:            On Error Resume Next
-810:            intPresedence = objFifthParenthesis(2)
+810:            intPrecedence = objFormulaParts(2)
 820:            Err.Clear()
-830:            objOperators = Split(objFifthParenthesis(3), ",")
+830:            objOperators = Split(objFormulaParts(3), ",")
 840:
 850:            With fNewCalculatedMember
 860:                .cmdAdd.Text = "Update"
@@ -1617,16 +1617,16 @@ L0:
 890:                .LoadNumericFields(objListFields)
 
 900:                .txtCaption.Text = strTemp
-                    ' A missing or non-numeric precedence part leaves intPresedence at 0, which
+                    ' A missing or non-numeric precedence part leaves intPrecedence at 0, which
                     ' selects optPrecedence1.
-                    If intPresedence = 0 Then
+                    If intPrecedence = 0 Then
                         .optPrecedence1.Checked = True
                     Else
                         .optPrecedence2.Checked = True
                     End If
 910:
 920:                On Error Resume Next
-930:                strField = objFourthParenthesis(0)
+930:                strField = objCalculatedFields(0)
 940:                If strField <> "" Then
                         ' Calculated formulas store internal names while the combos list captions,
                         ' so each name is looked up in column 3 and its caption from column 1 is
@@ -1647,7 +1647,7 @@ L0:
 1050:               Err.Clear()
 
 1060:               On Error Resume Next
-1070:               strField = objFourthParenthesis(1)
+1070:               strField = objCalculatedFields(1)
 1080:               If strField <> "" Then
                         .cboSecond.Enabled = True
 1090:                   .cboSecond.SelectedItem = GetSharepointFieldCaptionFromName(strField)
@@ -1665,7 +1665,7 @@ L0:
 1190:               Err.Clear()
 
 1200:               On Error Resume Next
-1210:               strField = objFourthParenthesis(2)
+1210:               strField = objCalculatedFields(2)
 1220:               If strField <> "" Then
                         .cboThird.Enabled = True
 1230:                   .cboThird.SelectedItem = GetSharepointFieldCaptionFromName(strField)
