@@ -10,50 +10,50 @@ Public Class fNewCalculatedMember
     ''' </summary>
     Public Function GetView() As String
 10:     On Error GoTo L0
-20:     Dim strFirstOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
-30:     Dim strSecondOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
-40:     Dim strThirdOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
-50:     Dim strOperator1 As String = GetArithmaticOperator(cboOperator1.Text)
+20:     Dim strFirstOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
+30:     Dim strSecondOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
+40:     Dim strThirdOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
+50:     Dim strOperator1 As String = GetArithmeticOperator(cboOperator1.Text)
 
         ' The expression grows step by step. With 2nd precedence its bracket stays open until the
         ' third-operand branch closes it. That branch is reachable only because 2nd precedence is
         ' enabled only while a second operator is chosen.
-        Dim strSecondString As String
+        Dim strExpression As String
         Dim strSecondOperator As String
 
 60:     If optPrecedence1.Checked Then
 70:         If strOperator1 = "/" Then
-80:             strSecondString = "IIf(" & strSecondOperandCaption & "<>0," & strFirstOperandCaption & " " & strOperator1 & " " & strSecondOperandCaption & ", 0)"
+80:             strExpression = "IIf(" & strSecondOperandName & "<>0," & strFirstOperandName & " " & strOperator1 & " " & strSecondOperandName & ", 0)"
 90:         Else
-100:            strSecondString = "(" & strFirstOperandCaption & " " & strOperator1 & " " & strSecondOperandCaption & ")"
+100:            strExpression = "(" & strFirstOperandName & " " & strOperator1 & " " & strSecondOperandName & ")"
 110:        End If
 120:    Else
-130:        strSecondString = strFirstOperandCaption & " " & strOperator1 & " (" & strSecondOperandCaption
+130:        strExpression = strFirstOperandName & " " & strOperator1 & " (" & strSecondOperandName
 140:    End If
 
 150:    If Not cboThird.Text = "" Then
 160:        If Not cboOperator2.Text = "" Then
-170:            strSecondOperator = GetArithmaticOperator(cboOperator2.Text)
+170:            strSecondOperator = GetArithmeticOperator(cboOperator2.Text)
 
 180:            If optPrecedence1.Checked Then
 190:                If strSecondOperator = "/" Then
-200:                    strSecondString = "IIf(" & strThirdOperandCaption & "<>0," & strSecondString & " " & strSecondOperator & _
-                                            " " & strThirdOperandCaption & ", 0)"
+200:                    strExpression = "IIf(" & strThirdOperandName & "<>0," & strExpression & " " & strSecondOperator & _
+                                            " " & strThirdOperandName & ", 0)"
 210:                Else
-220:                    strSecondString = strSecondString & " " & strSecondOperator & " " & strThirdOperandCaption
+220:                    strExpression = strExpression & " " & strSecondOperator & " " & strThirdOperandName
 230:                End If
 240:            Else
 250:                If strSecondOperator = "/" Then
-260:                    strSecondString = "IIf(" & strThirdOperandCaption & "<>0," & strSecondString & " " & strSecondOperator & _
-                                            " " & strThirdOperandCaption & "), 0)"
+260:                    strExpression = "IIf(" & strThirdOperandName & "<>0," & strExpression & " " & strSecondOperator & _
+                                            " " & strThirdOperandName & "), 0)"
 270:                Else
-280:                    strSecondString = strSecondString & " " & strSecondOperator & " " & strThirdOperandCaption & ")"
+280:                    strExpression = strExpression & " " & strSecondOperator & " " & strThirdOperandName & ")"
 290:                End If
 300:            End If
 310:        End If
 320:    End If
 
-330:    GetView = strSecondString
+330:    GetView = strExpression
 
 340:    Exit Function
 ' Erl reports the numeric label of the failing line, so keep the labels when editing.
@@ -69,33 +69,33 @@ L0:
     ''' </summary>
     Private Function GetView1() As String
 10:     On Error GoTo L0
-20:     Dim strFirstOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
-30:     Dim strSecondOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
-40:     Dim strThirdOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
+20:     Dim strFirstOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
+30:     Dim strSecondOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
+40:     Dim strThirdOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
 
-        Dim strSecondString As String
+        Dim strExpression As String
 
 50:     If optPrecedence1.Checked Then
-60:         strSecondString = "([" & strFirstOperandCaption & "] " & GetArithmaticOperator(cboOperator1.Text) & _
-                " [" & strSecondOperandCaption & "])"
+60:         strExpression = "([" & strFirstOperandName & "] " & GetArithmeticOperator(cboOperator1.Text) & _
+                " [" & strSecondOperandName & "])"
 70:     Else
-80:         strSecondString = "[" & strFirstOperandCaption & "] " & GetArithmaticOperator(cboOperator1.Text) & _
-                " ([" & strSecondOperandCaption & "]"
+80:         strExpression = "[" & strFirstOperandName & "] " & GetArithmeticOperator(cboOperator1.Text) & _
+                " ([" & strSecondOperandName & "]"
 90:     End If
 
 100:    If Not cboThird.Text = "" Then
 110:        If Not cboOperator2.Text = "" Then
 120:            If optPrecedence1.Checked Then
-130:                strSecondString = strSecondString & " " & GetArithmaticOperator(cboOperator2.Text) & _
-                                            " [" & strThirdOperandCaption & "]"
+130:                strExpression = strExpression & " " & GetArithmeticOperator(cboOperator2.Text) & _
+                                            " [" & strThirdOperandName & "]"
 140:            Else
-150:                strSecondString = strSecondString & " " & GetArithmaticOperator(cboOperator2.Text) & _
-                                            " [" & strThirdOperandCaption & "])"
+150:                strExpression = strExpression & " " & GetArithmeticOperator(cboOperator2.Text) & _
+                                            " [" & strThirdOperandName & "])"
 160:            End If
 170:        End If
 180:    End If
 
-190:    GetView1 = strSecondString
+190:    GetView1 = strExpression
 
 200:    Exit Function
 L0:
@@ -107,18 +107,18 @@ L0:
     'Brings the fields (non-formula based) that were selected for the calculated view
     Private Function GetSelectedFields() As String
 10:     On Error GoTo L0
-20:     Dim strFirstOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
-30:     Dim strSecondOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
-40:     Dim strThirdOperandCaption As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
+20:     Dim strFirstOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboFirst.Text)
+30:     Dim strSecondOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboSecond.Text)
+40:     Dim strThirdOperandName As String = fMain.GetSharepointFieldNameFromCaption(cboThird.Text)
 
         ' Comma-joined field names in operand order, for example "A,B,C". The third name is added
         ' only when a third field is chosen.
         Dim strFields As String
 
-50:     strFields = strFirstOperandCaption & "," & strSecondOperandCaption
+50:     strFields = strFirstOperandName & "," & strSecondOperandName
 
 60:     If Not cboThird.Text = "" Then
-70:         strFields = strFields & "," & strThirdOperandCaption
+70:         strFields = strFields & "," & strThirdOperandName
 80:     End If
 
 90:     GetSelectedFields = strFields
@@ -203,17 +203,17 @@ L0:
     ''' Tags must match the combo items exactly, including the spelling "SUBSTRACT". Any other tag,
     ''' including the blank one, leaves the result as Nothing.
     ''' </summary>
-    Private Function GetArithmaticOperator(ByVal strOperatorTag As String) As String
+    Private Function GetArithmeticOperator(ByVal strOperatorTag As String) As String
 
         Select Case UCase(strOperatorTag)
             Case "MULTIPLY"
-                GetArithmaticOperator = "*"
+                GetArithmeticOperator = "*"
             Case "DIVIDE"
-                GetArithmaticOperator = "/"
+                GetArithmeticOperator = "/"
             Case "ADD"
-                GetArithmaticOperator = "+"
+                GetArithmeticOperator = "+"
             Case "SUBSTRACT"
-                GetArithmaticOperator = "-"
+                GetArithmeticOperator = "-"
         End Select
 
     End Function
