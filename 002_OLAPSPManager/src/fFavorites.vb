@@ -6,7 +6,7 @@ Public Class fFavorites
     Private Sub LoadFavoritesFromRegistry()
         On Error GoTo L0
 
-        Dim klHive As Integer = &H80000001 '(HKEY_CURRENT_USER)
+        Dim klHive As Integer = Microsoft.Win32.RegistryHive.CurrentUser '(HKEY_CURRENT_USER)
         Dim strKeyPath As String = "Software\PeldeNor\OSS"
         Dim strValueName As String = "Favorites"
         Dim strValue As String = ""

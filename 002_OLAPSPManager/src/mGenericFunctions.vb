@@ -41,8 +41,7 @@ Module mGenericFunctions
         ' Int of (Upperbound - Lowerbound) * Rnd() + Lowerbound gives Lowerbound up to Upperbound
         ' - 1; with 1 and 6 the result is 1 to 5.
         Randomize()
-        Dim value As Object = Int((Upperbound - Lowerbound) * Rnd() + Lowerbound)
-        Return value
+        Return Int((Upperbound - Lowerbound) * Rnd() + Lowerbound)
     End Function
 
     ''' <summary>
