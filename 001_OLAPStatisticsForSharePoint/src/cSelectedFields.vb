@@ -87,7 +87,7 @@ Public Class cSelectedFields
 
             ' The domain column is added at most once, after every selected field, and only when a
             ' field keyed "SenderEmailAddress" is selected.
-            If CBool(Me.dicList.Contains("SenderEmailAddress")) Then
+            If Me.dicList.Contains("SenderEmailAddress") Then
                 If strFieldNamesPart = "" Then
                     strFieldNamesPart = "[DomainName]"
                 Else

@@ -68,15 +68,15 @@ Public Class frmMain
 150:
             ' The first piece is the site and every later piece overwrites rawstring, so the
             ' database path is the last piece.
-            For Each parityValue As Object In allparamsplit
+            For Each varParam As Object In allparamsplit
 160:
                 If i = 0 Then
 170:
-                    strSiteUrl = DecodeParameterFriendly(CStr(parityValue))
+                    strSiteUrl = DecodeParameterFriendly(CStr(varParam))
 180:
                 Else
 190:
-                    rawstring = DecodeParameterFriendly(CStr(parityValue))
+                    rawstring = DecodeParameterFriendly(CStr(varParam))
 200:
                 End If
 210:
@@ -142,16 +142,10 @@ Public Class frmMain
     ''' input comes back as a space.
     ''' </summary>
     Function EncodeParameterFriendly(ByVal strDBPath As String) As String
-        Dim strT As String
-
-        strT = Replace(strDBPath, " ", "*_*")
-        EncodeParameterFriendly = strT
+        EncodeParameterFriendly = Replace(strDBPath, " ", "*_*")
     End Function
     Function DecodeParameterFriendly(ByVal strRawPath As String) As String
-        Dim strT As String
-
-        strT = Replace(strRawPath, "*_*", " ")
-        DecodeParameterFriendly = strT
+        DecodeParameterFriendly = Replace(strRawPath, "*_*", " ")
     End Function
     ''' <summary>
     ''' Builds the cube from the local database using the field selection stored in the registry
@@ -276,11 +270,11 @@ Public Class frmMain
                             ' composite field.
                             j = 0
 710:                        For Each strT In Split(arrFieldSettings(0), ",")
-720:                            strHierarchyName = CStr(strT)
+720:                            strHierarchyName = strT
 730:                            objTempHierarchy = TolapCube1.AddHierarchy( _
                                                         objTempField.FieldName, _
                                                         objDataTable, _
-                                                        CStr(Split(arrFieldSettings(1), ",")(j)), _
+                                                        Split(arrFieldSettings(1), ",")(j), _
                                                         "", _
                                                         strHierarchyName)
 740:                            If CompositeHierarchy1 Is Nothing Then
